@@ -49,6 +49,8 @@ Public Class MainForm
     '    including alternating background images, text fonts, etc.
     '-----------------------------------------------------------------------
     Private Sub cboProducts_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles cboProducts.DrawItem
+        ' The combo also paints with index -1 when it has no item to show, as while the list is empty.
+        If e.Index < 0 Then Exit Sub
         ' Each list item is a DataRowView. The key comes from its "Value" column and the text from
         ' its "display" column. The top-most "(None)" entry is also a list item, with value "0".
         Dim prodPk As Integer = CType(CType(Me.cboProducts.Items(e.Index), DataRowView)("Value"), Integer)
@@ -112,6 +114,7 @@ Public Class MainForm
                             , myBrush _
                             , e.Bounds)
         End Using
+        activeFont.Dispose()
 
         ' draw focus rectangles, if applicable:
         If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
@@ -138,6 +141,8 @@ Public Class MainForm
     '    the last item selected from the list.
     '-----------------------------------------------------------------------
     Private Sub cboProducts_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboProducts.SelectedIndexChanged
+        ' With the selection cleared, the index is -1 and there is no item to inspect.
+        If Me.cboProducts.SelectedIndex < 0 Then Exit Sub
         ' INSPECT THE CURRENT RECORD AS THE COMBOBOX/LIST INDEX CHANGES:
         ' Get the primary key value of the selected list item:
         Dim prodPk As Integer = CType(CType(Me.cboProducts.Items(Me.cboProducts.SelectedIndex), DataRowView)("Value"), Integer)

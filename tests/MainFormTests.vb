@@ -45,6 +45,8 @@ Public Class MainFormTests
         Assert.False(Drawn(1).Contains(Color.DarkRed.ToArgb()))
         Assert.True(Drawn(2).Contains(Color.DarkRed.ToArgb()))
         Assert.False(Drawn(2).Contains(Color.DarkBlue.ToArgb()))
+        ' An owner-drawn combo paints with index -1 when it has no item to show: nothing is drawn.
+        Assert.Equal({0}, Drawn(-1))
     End Sub
 
     ''' <summary>The colours of the pixels that the combo's DrawItem paints for an entry.</summary>
