@@ -28,8 +28,6 @@ Namespace MicroFour.StrataFrame.Business
         Public Event SetDefaultValues()
         Public Event CheckFieldSecurity As EventHandler(Of CheckFieldSecurityEventArgsBase)
 
-        Private ReadOnly _BrokenRules As New List(Of KeyValuePair(Of String, String))
-
         Public Sub New()
         End Sub
 
@@ -95,20 +93,17 @@ Namespace MicroFour.StrataFrame.Business
             CurrentRowIndex = 0
         End Sub
 
+        ' No job checks rules, so the broken rules are not kept.
         Protected Sub AddBrokenRule(ByVal Field As System.Enum, ByVal ErrorMessage As String)
-            AddBrokenRule(Field.ToString(), ErrorMessage)
         End Sub
 
         Protected Sub AddBrokenRule(ByVal FieldName As String, ByVal ErrorMessage As String)
-            _BrokenRules.Add(New KeyValuePair(Of String, String)(FieldName, ErrorMessage))
         End Sub
 
         Protected Sub AddBrokenRuleByKey(ByVal Field As System.Enum, ByVal ErrorMessageKey As String)
-            AddBrokenRule(Field.ToString(), ErrorMessageKey)
         End Sub
 
         Protected Sub AddBrokenRuleByKey(ByVal FieldName As String, ByVal ErrorMessageKey As String)
-            AddBrokenRule(FieldName, ErrorMessageKey)
         End Sub
     End Class
 

@@ -42,8 +42,8 @@ Namespace MicroFour.StrataFrame.Data
         End Sub
 
         ''' <summary>
-        ''' Runs the command's text and parameters on the connection of the data source key, and
-        ''' loads the rows it returns into the table.
+        ''' Runs the command's text on the connection of the data source key, and loads the rows it
+        ''' returns into the table.
         ''' </summary>
         Friend Shared Sub FillTable(ByVal key As String, ByVal command As DbCommand, ByVal table As DataTable)
             Dim connection As DbConnection = _DataSources(key)
@@ -51,12 +51,6 @@ Namespace MicroFour.StrataFrame.Data
             Try
                 Using run As DbCommand = connection.CreateCommand()
                     run.CommandText = ToLimit(command.CommandText)
-                    For Each given As DbParameter In command.Parameters
-                        Dim parameter As DbParameter = run.CreateParameter()
-                        parameter.ParameterName = given.ParameterName
-                        parameter.Value = given.Value
-                        run.Parameters.Add(parameter)
-                    Next
                     Using reader As DbDataReader = run.ExecuteReader()
                         table.Load(reader)
                     End Using

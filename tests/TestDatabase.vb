@@ -36,10 +36,6 @@ Friend Module TestDatabase
                 End Using
             Next
         End Using
-        CallAppMain("SetDataSources")
+        GetType(AppMain).GetMethod("SetDataSources", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
     End Sub
-
-    Friend Function CallAppMain(ByVal name As String, ByVal ParamArray arguments() As Object) As Object
-        Return GetType(AppMain).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, arguments)
-    End Function
 End Module
